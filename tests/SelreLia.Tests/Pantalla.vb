@@ -1,0 +1,186 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's windows on one STA thread with a message loop, as the program does, and
+''' answers from the test's thread the dialogs that they open. Also makes the input files.
+''' </summary>
+Public Module Pantalla
+    Private ancla As Form
+    Private Const Privado As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    Public ReadOnly Libreria As String = If(IO.File.Exists("/usr/lib/x86_64-linux-gnu/libgs.so.10"), "/usr/lib/x86_64-linux-gnu/libgs.so.10", "/usr/lib/aarch64-linux-gnu/libgs.so.10")
+    Public Carpeta As String
+
+    ''' <summary>
+    ''' A new empty folder as the current directory, with a SelreLia.cfg of the given lines unless
+    ''' Nothing.
+    ''' </summary>
+    Public Sub NuevaCarpeta(ParamArray cfg() As String)
+        Carpeta = IO.Path.Combine(IO.Path.GetTempPath, "selrelia-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(Carpeta)
+        Environment.CurrentDirectory = Carpeta
+        If cfg.Length > 0 Then IO.File.WriteAllLines(IO.Path.Combine(Carpeta, "SelreLia.cfg"), cfg)
+    End Sub
+
+    Public Sub EnUI(ByVal accion As Action)
+        If ancla Is Nothing Then
+            Dim listo As New ManualResetEvent(False)
+            Dim hilo As New Thread(Sub()
+                                       ancla = New Form
+                                       ancla.Handle.ToString()
+                                       listo.Set()
+                                       Application.Run()
+                                   End Sub)
+            hilo.SetApartmentState(ApartmentState.STA)
+            hilo.IsBackground = True
+            hilo.Start()
+            listo.WaitOne()
+        End If
+        ancla.Invoke(accion)
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program's main window in the given culture, as a new default instance, without
+    ''' waiting: its Load may ask for the library. The culture flows from this thread into every
+    ''' call made on the windows' thread.
+    ''' </summary>
+    Public Sub Arrancar(ByVal cultura As String)
+        Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(cultura)
+        EnUI(Sub() SelreLia.My.MyProject.Forms.VentanaPrincipal = Nothing)
+        Lanzar(Sub() SelreLia.My.MyProject.Forms.VentanaPrincipal.Show())
+    End Sub
+
+    ''' <summary>
+    ''' A new folder with a valid cfg, and the main window started from it.
+    ''' </summary>
+    Public Sub Preparar(Optional ByVal cultura As String = "en-US")
+        NuevaCarpeta(Libreria, (IntPtr.Size * 8).ToString)
+        Arrancar(cultura)
+        Esperar("VentanaPrincipal")
+    End Sub
+
+    Public Function Principal() As VentanaPrincipal
+        Dim v As VentanaPrincipal = Nothing
+        EnUI(Sub() v = SelreLia.My.MyProject.Forms.VentanaPrincipal)
+        Return v
+    End Function
+
+    ''' <summary>
+    ''' Clicks without waiting, since the click may open a modal dialog.
+    ''' </summary>
+    Public Sub Pulsar(ByVal boton As Button)
+        Lanzar(AddressOf boton.PerformClick)
+    End Sub
+
+    Public Sub Lanzar(ByVal accion As Action)
+        ancla.BeginInvoke(accion)
+    End Sub
+
+    ''' <summary>
+    ''' Raises a control's event as Windows Forms does, through its protected On method.
+    ''' </summary>
+    Public Sub Evento(ByVal control As Control, ByVal metodo As String, ByVal args As EventArgs)
+        EnUI(Sub() control.GetType.GetMethod(metodo, Privado).Invoke(control, {args}))
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a button of the main window and returns the window it opens.
+    ''' </summary>
+    Public Function Abrir(Of T As Form)(ByVal boton As Button) As T
+        Pulsar(boton)
+        Return CType(Esperar(GetType(T).Name), T)
+    End Function
+
+    Public Function Esperar(ByVal tipo As String, Optional ByVal segundos As Integer = 60) As Form
+        Dim limite As Date = Date.Now.AddSeconds(segundos)
+        Do
+            Dim formularios As Form() = {}
+            Try
+                formularios = Application.OpenForms.Cast(Of Form).ToArray
+            Catch ex As InvalidOperationException
+            End Try
+            For Each f As Form In formularios
+                If f.GetType.Name = tipo AndAlso f.Visible AndAlso Not f.IsDisposed Then Return f
+            Next
+            Thread.Sleep(100)
+        Loop While Date.Now < limite
+        Throw New TimeoutException(tipo)
+    End Function
+
+    ''' <summary>
+    ''' Answers the next message box and returns its text.
+    ''' </summary>
+    Public Function Mensaje() As String
+        Dim f As Form = Esperar("MessageBoxForm")
+        Dim texto As String = CStr(f.GetType.GetField("msgbox_text", Privado).GetValue(f))
+        f.Invoke(New Action(AddressOf f.Close))
+        Return texto
+    End Function
+
+    ''' <summary>
+    ''' Answers the next file or folder dialog with ruta, or cancels it when ruta is Nothing.
+    ''' </summary>
+    Public Sub Elegir(ByVal ruta As String)
+        Dim f As Form = Esperar("DialogForm")
+        Dim dialogo As Object = f.GetType.GetField("owner", Privado).GetValue(f)
+        Dim tipo As Type = If(TypeOf dialogo Is FileDialog, GetType(FileDialog), GetType(FolderBrowserDialog))
+        Dim campo As Func(Of String, Object) = Function(nombre) tipo.GetField(nombre, Privado).GetValue(dialogo)
+        f.Invoke(New Action(Sub()
+                                If ruta Is Nothing Then
+                                    CType(campo("cancelButton"), Button).PerformClick()
+                                ElseIf TypeOf dialogo Is FileDialog Then
+                                    ' The user types the path into the name box and presses the
+                                    ' dialog's own button.
+                                    CType(campo("fileNameComboBox"), ComboBox).Text = ruta
+                                    CType(campo("openSaveButton"), Button).PerformClick()
+                                Else
+                                    CType(dialogo, FolderBrowserDialog).SelectedPath = ruta
+                                    CType(campo("okButton"), Button).PerformClick()
+                                End If
+                            End Sub))
+        While f.Visible And Not f.IsDisposed
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Runs a program of the machine and returns what it printed.
+    ''' </summary>
+    Public Function Ejecutar(ByVal programa As String, ByVal argumentos As String) As String
+        Dim info As New ProcessStartInfo(programa, argumentos)
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        Using p As Process = Process.Start(info)
+            Dim salida As String = p.StandardOutput.ReadToEnd
+            p.WaitForExit()
+            Return salida
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Writes a PostScript file of 144 x 72 point pages, one word a page, in the current folder;
+    ''' with pdf True it is turned into a PDF by Ghostscript's own program.
+    ''' </summary>
+    Public Function Documento(ByVal nombre As String, ByVal pdf As Boolean, ParamArray palabras() As String) As String
+        Dim ps As String = IO.Path.Combine(Carpeta, IO.Path.GetFileNameWithoutExtension(nombre) & ".ps")
+        Dim texto As String = "%!PS" & vbLf & "<< /PageSize [144 72] >> setpagedevice /Helvetica findfont 20 scalefont setfont" & vbLf
+        For Each palabra As String In palabras
+            texto &= "10 30 moveto (" & palabra & ") show showpage" & vbLf
+        Next
+        IO.File.WriteAllText(ps, texto)
+        If Not pdf Then Return ps
+        Dim destino As String = IO.Path.Combine(Carpeta, nombre)
+        Ejecutar("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=pdfwrite -sOutputFile=" & destino & " " & ps)
+        Return destino
+    End Function
+
+    Public Function Paginas(ByVal pdf As String) As Integer
+        Return CInt(Ejecutar("pdfinfo", pdf).Split(vbLf.ToCharArray).First(Function(l) l.StartsWith("Pages:")).Substring(6).Trim)
+    End Function
+
+    ''' <summary>
+    ''' The words of a PDF, in page order.
+    ''' </summary>
+    Public Function Palabras(ByVal pdf As String) As String
+        Return String.Join(" ", Ejecutar("pdftotext", pdf & " -").Split(New Char() {" "c, vbLf(0), vbFormFeed(0)}, StringSplitOptions.RemoveEmptyEntries))
+    End Function
+End Module
