@@ -98,7 +98,9 @@ Public Class VentanaConcatenarArchivos
         If (e.Effect And DragDropEffects.Copy) <> 0 Then
 
             Dim objeto As DataObject = e.Data
-            Dim nuevos As Specialized.StringCollection = objeto.GetFileDropList
+            ' The names are read as the array that a drop holds: Mono's GetFileDropList fails on it.
+            Dim nuevos As New Specialized.StringCollection
+            nuevos.AddRange(objeto.GetData(DataFormats.FileDrop))
             ActualizarLista(nuevos)
 
         ElseIf (e.Effect And DragDropEffects.Move) <> 0 Then
