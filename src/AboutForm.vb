@@ -17,16 +17,27 @@ Public Class AboutForm
         VentanaPrincipal.Show()
     End Sub
 
-    ' Each address opens in the system's mail client or browser.
+    ''' <summary>
+    ''' Opens the address in the system's mail client or browser; Mono can't open an address
+    ''' itself, so elsewhere than on Windows xdg-open does it.
+    ''' </summary>
+    Private Sub abrir(ByVal direccion As String)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+            Process.Start(direccion)
+        Else
+            Process.Start("xdg-open", direccion)
+        End If
+    End Sub
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Process.Start("mailto:developer@mail.example")
+        abrir("mailto:developer@mail.example")
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Process.Start("https://www.paypal.com/")
+        abrir("https://www.paypal.com/")
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Process.Start("https://mail.example/")
+        abrir("https://mail.example/")
     End Sub
 End Class
