@@ -41,11 +41,15 @@ Public Module Pantalla
     ''' <summary>
     ''' Starts the program's main window in the given culture, as a new default instance, without
     ''' waiting: its Load may ask for the library. The culture flows from this thread into every
-    ''' call made on the windows' thread.
+    ''' call made on the windows' thread. The join window, shown modal, is kept after closing, so
+    ''' it is made anew too.
     ''' </summary>
     Public Sub Arrancar(ByVal cultura As String)
         Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(cultura)
-        EnUI(Sub() SelreLia.My.MyProject.Forms.VentanaPrincipal = Nothing)
+        EnUI(Sub()
+                 SelreLia.My.MyProject.Forms.VentanaPrincipal = Nothing
+                 SelreLia.My.MyProject.Forms.VentanaConcatenarArchivos = Nothing
+             End Sub)
         Lanzar(Sub() SelreLia.My.MyProject.Forms.VentanaPrincipal.Show())
     End Sub
 
