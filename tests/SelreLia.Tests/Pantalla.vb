@@ -35,7 +35,31 @@ Public Module Pantalla
             hilo.Start()
             listo.WaitOne()
         End If
-        ancla.Invoke(accion)
+        EnHilo(ancla, accion)
+    End Sub
+
+    ''' <summary>
+    ''' Runs accion on the thread of the control and waits for it, a minute at most.
+    ''' </summary>
+    Private Sub EnHilo(ByVal control As Control, ByVal accion As Action)
+        If Not control.InvokeRequired Then
+            accion()
+            Return
+        End If
+        Dim llamada As IAsyncResult = control.BeginInvoke(accion)
+        If Not llamada.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException(accion.Method.Name)
+        control.EndInvoke(llamada)
+    End Sub
+
+    ''' <summary>
+    ''' Waits until condicion holds, a minute at most.
+    ''' </summary>
+    Public Sub Hasta(ByVal condicion As Func(Of Boolean), ByVal que As String)
+        Dim limite As Date = Date.Now.AddMinutes(1)
+        While Not condicion()
+            If Date.Now > limite Then Throw New TimeoutException(que)
+            Thread.Sleep(50)
+        End While
     End Sub
 
     ''' <summary>
@@ -75,6 +99,14 @@ Public Module Pantalla
         Lanzar(AddressOf boton.PerformClick)
     End Sub
 
+    ''' <summary>
+    ''' Closes a tool window once its worker has ended the run.
+    ''' </summary>
+    Public Sub Cerrar(ByVal v As Form)
+        Hasta(Function() Not CBool(v.GetType.GetField("Trabajando", Privado).GetValue(v)), "fin del trabajo")
+        EnUI(AddressOf v.Close)
+    End Sub
+
     Public Sub Lanzar(ByVal accion As Action)
         ancla.BeginInvoke(accion)
     End Sub
@@ -94,20 +126,16 @@ Public Module Pantalla
         Return CType(Esperar(GetType(T).Name), T)
     End Function
 
-    Public Function Esperar(ByVal tipo As String, Optional ByVal segundos As Integer = 60) As Form
-        Dim limite As Date = Date.Now.AddSeconds(segundos)
-        Do
-            Dim formularios As Form() = {}
-            Try
-                formularios = Application.OpenForms.Cast(Of Form).ToArray
-            Catch ex As InvalidOperationException
-            End Try
-            For Each f As Form In formularios
-                If f.GetType.Name = tipo AndAlso f.Visible AndAlso Not f.IsDisposed Then Return f
-            Next
-            Thread.Sleep(100)
-        Loop While Date.Now < limite
-        Throw New TimeoutException(tipo)
+    Public Function Esperar(ByVal tipo As String) As Form
+        Dim hallado As Form = Nothing
+        Hasta(Function()
+                  Try
+                      hallado = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = tipo AndAlso f.Visible AndAlso Not f.IsDisposed)
+                  Catch ex As InvalidOperationException
+                  End Try
+                  Return hallado IsNot Nothing
+              End Function, tipo)
+        Return hallado
     End Function
 
     ''' <summary>
@@ -116,7 +144,7 @@ Public Module Pantalla
     Public Function Mensaje() As String
         Dim f As Form = Esperar("MessageBoxForm")
         Dim texto As String = CStr(f.GetType.GetField("msgbox_text", Privado).GetValue(f))
-        f.Invoke(New Action(AddressOf f.Close))
+        EnHilo(f, AddressOf f.Close)
         Return texto
     End Function
 
@@ -128,22 +156,20 @@ Public Module Pantalla
         Dim dialogo As Object = f.GetType.GetField("owner", Privado).GetValue(f)
         Dim tipo As Type = If(TypeOf dialogo Is FileDialog, GetType(FileDialog), GetType(FolderBrowserDialog))
         Dim campo As Func(Of String, Object) = Function(nombre) tipo.GetField(nombre, Privado).GetValue(dialogo)
-        f.Invoke(New Action(Sub()
-                                If ruta Is Nothing Then
-                                    CType(campo("cancelButton"), Button).PerformClick()
-                                ElseIf TypeOf dialogo Is FileDialog Then
-                                    ' The user types the path into the name box and presses the
-                                    ' dialog's own button.
-                                    CType(campo("fileNameComboBox"), ComboBox).Text = ruta
-                                    CType(campo("openSaveButton"), Button).PerformClick()
-                                Else
-                                    CType(dialogo, FolderBrowserDialog).SelectedPath = ruta
-                                    CType(campo("okButton"), Button).PerformClick()
-                                End If
-                            End Sub))
-        While f.Visible And Not f.IsDisposed
-            Thread.Sleep(50)
-        End While
+        EnHilo(f, Sub()
+                      If ruta Is Nothing Then
+                          CType(campo("cancelButton"), Button).PerformClick()
+                      ElseIf TypeOf dialogo Is FileDialog Then
+                          ' The user types the path into the name box and presses the
+                          ' dialog's own button.
+                          CType(campo("fileNameComboBox"), ComboBox).Text = ruta
+                          CType(campo("openSaveButton"), Button).PerformClick()
+                      Else
+                          CType(dialogo, FolderBrowserDialog).SelectedPath = ruta
+                          CType(campo("okButton"), Button).PerformClick()
+                      End If
+                  End Sub)
+        Hasta(Function() Not f.Visible Or f.IsDisposed, "cierre del diálogo")
     End Sub
 
     ''' <summary>
@@ -175,10 +201,6 @@ Public Module Pantalla
         Dim destino As String = IO.Path.Combine(Carpeta, nombre)
         Ejecutar("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=pdfwrite -sOutputFile=" & destino & " " & ps)
         Return destino
-    End Function
-
-    Public Function Paginas(ByVal pdf As String) As Integer
-        Return CInt(Ejecutar("pdfinfo", pdf).Split(vbLf.ToCharArray).First(Function(l) l.StartsWith("Pages:")).Substring(6).Trim)
     End Function
 
     ''' <summary>

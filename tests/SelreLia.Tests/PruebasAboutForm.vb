@@ -21,10 +21,7 @@ Public Class PruebasAboutForm
         For Each boton As Button In {v.Button1, v.Button2, v.Button3}
             Dim lineas As Integer = If(IO.File.Exists(registro), IO.File.ReadAllLines(registro).Length, 0)
             EnUI(AddressOf boton.PerformClick)
-            Dim limite As Date = Date.Now.AddSeconds(30)
-            While (Not IO.File.Exists(registro) OrElse IO.File.ReadAllLines(registro).Length = lineas) And Date.Now < limite
-                Thread.Sleep(100)
-            End While
+            Hasta(Function() IO.File.Exists(registro) AndAlso IO.File.ReadAllLines(registro).Length > lineas, boton.Text)
         Next
         Assert.Equal({"mailto:developer@mail.example", "https://www.paypal.com/", "https://mail.example/"}, IO.File.ReadAllLines(registro))
         EnUI(AddressOf v.Close)

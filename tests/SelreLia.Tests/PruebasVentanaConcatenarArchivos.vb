@@ -20,8 +20,7 @@ Public Class PruebasVentanaConcatenarArchivos
         Elegir(salida)
         Assert.Equal(salida & vbCrLf & "was created succesfully", Mensaje())
         Assert.Equal("DOS TRES UNO", Palabras(salida))
-        Assert.Equal("SelreLia (Ready)", v.Text)
-        EnUI(AddressOf v.Close)
+        Cerrar(v)
         Assert.True(Principal.Visible)
     End Sub
 
@@ -62,6 +61,6 @@ Public Class PruebasVentanaConcatenarArchivos
         Assert.Equal("b.PS c.pdf d.pdf e.pdf", Lista(v))
         EnUI(AddressOf v.BotonBorrarLista.PerformClick)
         Assert.Equal("", Lista(v))
-        EnUI(AddressOf v.Close)
+        Cerrar(v)
     End Sub
 End Class

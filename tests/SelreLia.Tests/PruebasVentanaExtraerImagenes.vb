@@ -21,7 +21,7 @@ Public Class PruebasVentanaExtraerImagenes
         Dim imagenes As String() = IO.Directory.GetFiles(Carpeta, "*.png").Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f).ToArray
         Assert.Equal({"0000000002doc.pdf.png", "0000000003doc.pdf.png"}, imagenes)
         Assert.Equal("PNG 300x150", Ejecutar("identify", "-format ""%m %wx%h"" " & IO.Path.Combine(Carpeta, imagenes(0))))
-        EnUI(AddressOf v.Close)
+        Cerrar(v)
         Assert.True(Principal.Visible)
     End Sub
 End Class

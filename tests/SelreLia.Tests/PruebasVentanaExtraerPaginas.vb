@@ -24,7 +24,7 @@ Public Class PruebasVentanaExtraerPaginas
         Dim v As VentanaExtraerPaginas = Extraer("1,3-2")
         Assert.Equal("The task ended succesfully", Mensaje())
         Assert.Equal("0000000001doc.pdf=UNO 0000000002doc.pdf=DOS 0000000003doc.pdf=TRES", Salidas())
-        EnUI(AddressOf v.Close)
+        Cerrar(v)
         Assert.True(Principal.Visible)
     End Sub
 
@@ -33,21 +33,22 @@ Public Class PruebasVentanaExtraerPaginas
     ''' </summary>
     <Fact>
     Public Sub LaListaDePaginasSaltaRangosAbiertosYGuionesRepetidos()
-        Extraer("3-, -1, 2--4,,4 ,")
+        Dim v As VentanaExtraerPaginas = Extraer("3-, -1, 2--4,,4 ,")
         Assert.Equal("The task ended succesfully", Mensaje())
         Assert.Equal("0000000004doc.pdf=CUATRO", Salidas())
+        Cerrar(v)
     End Sub
 
     <Fact>
     Public Sub MientrasTrabajaNoSeCierraNiEmpiezaOtraVez()
-        Dim v As VentanaExtraerPaginas = Extraer("1-200")
+        Dim v As VentanaExtraerPaginas = Extraer("1-600")
         Lanzar(AddressOf v.Close)
         Assert.Equal("Please wait that I've finnished my work, please.", Mensaje())
         Pulsar(v.Button3)
         Assert.Equal("Please wait that I've finnished my work, please.", Mensaje())
         Assert.Equal("The task ended succesfully", Mensaje())
         Assert.True(v.Visible)
-        EnUI(AddressOf v.Close)
+        Cerrar(v)
         Assert.True(v.IsDisposed)
     End Sub
 End Class

@@ -15,7 +15,7 @@ Public Class PruebasVentanaExtraerParteArchivo
         Elegir(salida)
         Assert.Equal(salida & vbCrLf & "was created succesfully", Mensaje())
         Assert.Equal("DOS TRES", Palabras(salida))
-        EnUI(AddressOf v.Close)
+        Cerrar(v)
         Assert.True(Principal.Visible)
     End Sub
 
@@ -29,6 +29,6 @@ Public Class PruebasVentanaExtraerParteArchivo
         Pulsar(v.Button2)
         Assert.Equal("/no/existe.pdf does not exist.", Mensaje())
         Assert.Equal("SelreLia (Ready)", v.Text)
-        EnUI(AddressOf v.Close)
+        Cerrar(v)
     End Sub
 End Class

@@ -10,7 +10,7 @@ Public Class PruebasVentanaExtraerTexto
         Elegir(txt)
         Assert.Equal(txt & vbCrLf & "was created succesfully", Mensaje())
         Assert.Matches("^\s*HOLA\s+MUNDO\s*$", IO.File.ReadAllText(txt))
-        EnUI(AddressOf v.Close)
+        Cerrar(v)
         Assert.True(Principal.Visible)
     End Sub
 End Class

@@ -16,7 +16,7 @@ Public Class PruebasVentanaGenerarTiff
         Pulsar(v.Button3)
         Assert.Equal(tif & vbCrLf & "ha sido creado con éxito", Mensaje())
         Assert.Equal("200x100 100 LZW;200x100 100 LZW;200x100 100 LZW;", Ejecutar("identify", "-format ""%wx%h %x %C;"" " & tif))
-        EnUI(AddressOf v.Close)
+        Cerrar(v)
         Assert.True(Principal.Visible)
     End Sub
 
@@ -38,6 +38,6 @@ Public Class PruebasVentanaGenerarTiff
         Assert.Equal(ps & " is not a valid file.", Mensaje())
         Assert.Equal("SelreLia (Ready)", v.Text)
         Assert.False(IO.File.Exists(IO.Path.Combine(Carpeta, "doc.tif")))
-        EnUI(AddressOf v.Close)
+        Cerrar(v)
     End Sub
 End Class
