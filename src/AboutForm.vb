@@ -22,7 +22,7 @@ Public Class AboutForm
     ''' itself, so elsewhere than on Windows xdg-open does it.
     ''' </summary>
     Private Sub abrir(ByVal direccion As String)
-        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+        If enWindows() Then
             Process.Start(direccion)
         Else
             Process.Start("xdg-open", direccion)

@@ -23,7 +23,7 @@ Module LibreriaGhostscript
     ''' </summary>
     Private argumentos As List(Of String)
 
-    Private Function enWindows() As Boolean
+    Public Function enWindows() As Boolean
         Return Environment.OSVersion.Platform = PlatformID.Win32NT
     End Function
 
