@@ -93,19 +93,31 @@ Public Module Pantalla
     End Function
 
     ''' <summary>
-    ''' Clicks without waiting, since the click may open a modal dialog.
+    ''' Clicks without waiting, since the click may open a modal dialog. The button takes the focus
+    ''' first, as under a user's click, so no text box of the window keeps a caret: Mono's X11
+    ''' driver has one caret for all threads, and may crash when a dialog on a worker takes it.
     ''' </summary>
     Public Sub Pulsar(ByVal boton As Button)
-        Lanzar(AddressOf boton.PerformClick)
+        Lanzar(Sub()
+                   boton.Focus()
+                   boton.PerformClick()
+               End Sub)
     End Sub
 
     ''' <summary>
     ''' Closes a tool window once its worker has ended the run.
     ''' </summary>
     Public Sub Cerrar(ByVal v As Form)
-        Hasta(Function() Not CBool(v.GetType.GetField("Trabajando", Privado).GetValue(v)), "fin del trabajo")
+        Hasta(Function() Not Trabajando(v), "fin del trabajo")
         EnUI(AddressOf v.Close)
     End Sub
+
+    ''' <summary>
+    ''' Whether the tool window's worker is running, as its own flag says.
+    ''' </summary>
+    Public Function Trabajando(ByVal v As Form) As Boolean
+        Return CBool(v.GetType.GetField("Trabajando", Privado).GetValue(v))
+    End Function
 
     Public Sub Lanzar(ByVal accion As Action)
         ancla.BeginInvoke(accion)

@@ -42,6 +42,7 @@ Public Class PruebasVentanaExtraerPaginas
     <Fact>
     Public Sub MientrasTrabajaNoSeCierraNiEmpiezaOtraVez()
         Dim v As VentanaExtraerPaginas = Extraer("1-600")
+        Hasta(Function() Trabajando(v), "inicio del trabajo")
         Lanzar(AddressOf v.Close)
         Assert.Equal("Please wait that I've finnished my work, please.", Mensaje())
         Pulsar(v.Button3)
