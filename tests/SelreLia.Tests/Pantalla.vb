@@ -94,8 +94,7 @@ Public Module Pantalla
 
     ''' <summary>
     ''' Clicks without waiting, since the click may open a modal dialog. The button takes the focus
-    ''' first, as under a user's click, so no text box of the window keeps a caret: Mono's X11
-    ''' driver has one caret for all threads, and may crash when a dialog on a worker takes it.
+    ''' first, as under a user's click.
     ''' </summary>
     Public Sub Pulsar(ByVal boton As Button)
         Lanzar(Sub()

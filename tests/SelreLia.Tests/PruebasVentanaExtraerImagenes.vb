@@ -1,7 +1,7 @@
 Public Class PruebasVentanaExtraerImagenes
 
     ''' <summary>
-    ''' A reversed range gives its pages in order and an open range none.
+    ''' A reversed range gives each of its pages and an open range none.
     ''' </summary>
     <Fact>
     Public Sub CadaPaginaDeLaListaVaASuImagen()
