@@ -220,6 +220,13 @@ Public Class VentanaConcatenarArchivos
             If Clipboard.ContainsFileDropList Then
                 Dim nuevos As New Collections.Specialized.StringCollection
                 nuevos = Clipboard.GetFileDropList
+                ' Mono gives no list copied in another program, only its text: one file:// address a line.
+                If nuevos Is Nothing Then
+                    nuevos = New Collections.Specialized.StringCollection
+                    For Each linea As String In Clipboard.GetText.Split(New Char() {vbCr(0), vbLf(0)}, StringSplitOptions.RemoveEmptyEntries)
+                        nuevos.Add(If(linea.StartsWith("file://"), New Uri(linea).LocalPath, linea))
+                    Next
+                End If
                 ActualizarLista(nuevos)
             End If
 

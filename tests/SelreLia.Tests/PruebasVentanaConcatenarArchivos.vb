@@ -25,14 +25,21 @@ Public Class PruebasVentanaConcatenarArchivos
     End Sub
 
     ''' <summary>
-    ''' Pasting and dropping take only new .pdf and .ps files; dragged items land before the item
-    ''' they are dropped on, the bin removes them, the arrows sort and the cleaner empties the list.
+    ''' Pasting, from another program or this one, and dropping take only new .pdf and .ps files;
+    ''' dragged items land before the item they are dropped on, the bin removes them, the arrows sort
+    ''' and the cleaner empties the list.
     ''' </summary>
     <Fact>
     Public Sub LaListaFiltraMueveBorraYOrdena()
         Preparar()
         Dim v As VentanaConcatenarArchivos = Abrir(Of VentanaConcatenarArchivos)(Principal.ConcatenarArchivos)
         Dim ruta As Func(Of String, String) = Function(n) IO.Path.Combine(Carpeta, n)
+        ' A list copied in another program, as a file manager offers it. It comes first: once this
+        ' process has put a list on the clipboard, Mono fails to read one from another program.
+        IO.File.WriteAllText(ruta("lista"), "file://" & ruta("a.pdf") & vbCrLf & "file://" & ruta("notas.txt") & vbCrLf)
+        Ejecutar("sh", "-c ""xclip -selection clipboard -t text/uri-list -i lista >/dev/null 2>&1""")
+        Evento(v.ListaArchivosConcatenar, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.V))
+        Assert.Equal("a.pdf", Lista(v))
         EnUI(Sub() Clipboard.SetFileDropList(New Specialized.StringCollection From {ruta("a.pdf"), ruta("b.PS"), ruta("notas.txt"), ruta("sinextension")}))
         Evento(v.ListaArchivosConcatenar, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.V))
         Assert.Equal("a.pdf b.PS", Lista(v))
