@@ -1,6 +1,20 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
+''' Deletes, after each test, the folder that it made.
+''' </summary>
+Public MustInherit Class Prueba
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Carpeta Is Nothing Then Return
+        IO.Directory.Delete(Carpeta, True)
+        Carpeta = Nothing
+        CarpetaDeLosDialogos(IO.Path.GetTempPath)
+    End Sub
+End Class
+
+''' <summary>
 ''' Runs the program's windows on one STA thread with a message loop, as the program does, and
 ''' answers from the test's thread the dialogs that they open. Also makes the input files.
 ''' </summary>
@@ -18,7 +32,16 @@ Public Module Pantalla
         Carpeta = IO.Path.Combine(IO.Path.GetTempPath, "selrelia-" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(Carpeta)
         Environment.CurrentDirectory = Carpeta
+        CarpetaDeLosDialogos(Carpeta)
         If cfg.Length > 0 Then IO.File.WriteAllLines(IO.Path.Combine(Carpeta, "SelreLia.cfg"), cfg)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's file dialogs open in the last folder used; when it is gone they open in Desktop, and
+    ''' there they take no typed path if the home folder has no Desktop. This sets that folder.
+    ''' </summary>
+    Public Sub CarpetaDeLosDialogos(ByVal ruta As String)
+        GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", ruta})
     End Sub
 
     Public Sub EnUI(ByVal accion As Action)

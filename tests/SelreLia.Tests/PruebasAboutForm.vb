@@ -1,4 +1,5 @@
 Public Class PruebasAboutForm
+    Inherits Prueba
 
     ''' <summary>
     ''' Each button hands its address to xdg-open, which hands it to the program in BROWSER: here

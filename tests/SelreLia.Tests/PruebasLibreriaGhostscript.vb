@@ -2,6 +2,7 @@
 ''' The calls' failure value, which every window hands to comprobarerror.
 ''' </summary>
 Public Class PruebasLibreriaGhostscript
+    Inherits Prueba
 
     <Fact>
     Public Sub FallanSinLibreriaSinInstanciaOConUnArchivoDanado()

@@ -1,4 +1,5 @@
 Public Class PruebasVentanaConcatenarArchivos
+    Inherits Prueba
 
     Private Function Lista(ByVal v As VentanaConcatenarArchivos) As String
         Dim nombres As String = ""

@@ -1,4 +1,5 @@
 Public Class PruebasVentanaExtraerImagenes
+    Inherits Prueba
 
     ''' <summary>
     ''' A reversed range gives each of its pages and an open range none.

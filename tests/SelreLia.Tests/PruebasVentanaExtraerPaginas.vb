@@ -1,4 +1,5 @@
 Public Class PruebasVentanaExtraerPaginas
+    Inherits Prueba
 
     Private Function Extraer(ByVal paginas As String) As VentanaExtraerPaginas
         Preparar()

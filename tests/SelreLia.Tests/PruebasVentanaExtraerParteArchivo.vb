@@ -1,4 +1,5 @@
 Public Class PruebasVentanaExtraerParteArchivo
+    Inherits Prueba
 
     <Fact>
     Public Sub LasPaginasPedidasVanAUnPdfNuevo()

@@ -1,4 +1,5 @@
 Public Class PruebasVentanaExtraerTexto
+    Inherits Prueba
 
     <Fact>
     Public Sub ElTextoDeLasPaginasVaAUnTxt()

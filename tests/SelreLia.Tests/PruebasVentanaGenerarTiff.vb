@@ -1,4 +1,5 @@
 Public Class PruebasVentanaGenerarTiff
+    Inherits Prueba
 
     <Fact>
     Public Sub TodasLasPaginasVanAUnTif()

@@ -1,4 +1,5 @@
 Public Class PruebasVentanaPrincipal
+    Inherits Prueba
 
     Private Function Textos(ByVal v As VentanaPrincipal) As String
         Dim t As String = ""
