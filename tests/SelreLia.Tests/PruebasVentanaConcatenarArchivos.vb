@@ -22,7 +22,8 @@ Public Class PruebasVentanaConcatenarArchivos
         Assert.Equal(salida & vbCrLf & "was created succesfully", Mensaje())
         Assert.Equal("DOS TRES UNO", Palabras(salida))
         Cerrar(v)
-        Assert.True(Principal.Visible)
+        ' The join window is modal: the main window shows again once its loop ends, after Close.
+        Hasta(Function() Principal.Visible, "ventana principal tras el diálogo")
     End Sub
 
     ''' <summary>
@@ -39,6 +40,8 @@ Public Class PruebasVentanaConcatenarArchivos
         ' process has put a list on the clipboard, Mono fails to read one from another program.
         IO.File.WriteAllText(ruta("lista"), "file://" & ruta("a.pdf") & vbCrLf & "file://" & ruta("notas.txt") & vbCrLf)
         Ejecutar("sh", "-c ""xclip -selection clipboard -t text/uri-list -i lista >/dev/null 2>&1""")
+        ' xclip's process in the background takes the clipboard a moment after the command returns.
+        Hasta(Function() Ejecutar("xclip", "-o -selection clipboard -t TARGETS").Contains("text/uri-list"), "xclip")
         Evento(v.ListaArchivosConcatenar, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.V))
         Assert.Equal("a.pdf", Lista(v))
         EnUI(Sub() Clipboard.SetFileDropList(New Specialized.StringCollection From {ruta("a.pdf"), ruta("b.PS"), ruta("notas.txt"), ruta("sinextension")}))
