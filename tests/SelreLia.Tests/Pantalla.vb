@@ -1,7 +1,8 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Deletes, after each test, the folder that it made.
+''' Deletes, after each test, the folder that it made, and leaves Mono's file dialogs pointed at
+''' the temp folder instead.
 ''' </summary>
 Public MustInherit Class Prueba
     Implements IDisposable
