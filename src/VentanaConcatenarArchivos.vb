@@ -155,8 +155,9 @@ Public Class VentanaConcatenarArchivos
             Dim elementosborrados As Integer = 0
             For Each elemento In items_selecc
                 ' Counts the dragged items that sat before the target, because removing them moves
-                ' the target that many places up.
-                If HighlightIndexFinal > elemento.Index Then
+                ' the target that many places up. Removing them moves the later dragged items up
+                ' too, so the count so far is added back to their index.
+                If HighlightIndexFinal > elemento.Index + elementosborrados Then
                     elementosborrados = elementosborrados + 1
                 End If
                 elemento.Remove()

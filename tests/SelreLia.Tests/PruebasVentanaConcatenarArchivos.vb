@@ -11,6 +11,23 @@ Public Class PruebasVentanaConcatenarArchivos
         Evento(lista, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, archivos), 0, x, y, efecto, efecto))
     End Sub
 
+    ''' <summary>
+    ''' Drags rows 1 and 2, selected, onto the row destino.
+    ''' </summary>
+    Private Sub Arrastrar(ByVal v As VentanaConcatenarArchivos, ByVal destino As Integer)
+        Dim punto As Point
+        EnUI(Sub()
+                 Dim lista As ListView = v.ListaArchivosConcatenar
+                 lista.SelectedItems.Clear()
+                 lista.Items(1).Selected = True
+                 lista.Items(2).Selected = True
+                 v.GetType.GetField("items_seleccionados", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(v, lista.SelectedItems)
+                 Dim fila As Rectangle = lista.GetItemRect(destino)
+                 punto = lista.PointToScreen(New Point(fila.X + 5, fila.Y + fila.Height \ 2))
+             End Sub)
+        Soltar(v.ListaArchivosConcatenar, DragDropEffects.Move, punto.X, punto.Y)
+    End Sub
+
     <Fact>
     Public Sub LosArchivosSoltadosSeUnenEnElOrdenDeLaLista()
         Preparar()
@@ -50,16 +67,10 @@ Public Class PruebasVentanaConcatenarArchivos
         Soltar(v.ListaArchivosConcatenar, DragDropEffects.Copy, 0, 0, ruta("a.pdf"), ruta("c.pdf"), ruta("d.pdf"), ruta("e.pdf"))
         Assert.Equal("a.pdf b.PS c.pdf d.pdf e.pdf", Lista(v))
 
-        Dim punto As Point
-        EnUI(Sub()
-                 Dim lista As ListView = v.ListaArchivosConcatenar
-                 lista.Items(1).Selected = True
-                 lista.Items(2).Selected = True
-                 v.GetType.GetField("items_seleccionados", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(v, lista.SelectedItems)
-                 Dim fila As Rectangle = lista.GetItemRect(4)
-                 punto = lista.PointToScreen(New Point(fila.X + 5, fila.Y + fila.Height \ 2))
-             End Sub)
-        Soltar(v.ListaArchivosConcatenar, DragDropEffects.Move, punto.X, punto.Y)
+        Arrastrar(v, 4)
+        Assert.Equal("a.pdf d.pdf b.PS c.pdf e.pdf", Lista(v))
+        ' Dropped on the last of them, the dragged rows stay where they are.
+        Arrastrar(v, 2)
         Assert.Equal("a.pdf d.pdf b.PS c.pdf e.pdf", Lista(v))
 
         EnUI(Sub() v.ListaArchivosConcatenar.Items(0).Selected = True)
