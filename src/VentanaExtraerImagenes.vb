@@ -292,7 +292,7 @@ Public Class VentanaExtraerImagenes
             arg = "-dLastPage=" & numeros(counter)
             retorno = aniadirarglib(arg)
             comprobarerror(retorno)
-            aniadirarglib(TextBox1.Text)
+            retorno = aniadirarglib(TextBox1.Text)
             comprobarerror(retorno)
             retorno = ejecutarlib()
             comprobarerror(retorno)

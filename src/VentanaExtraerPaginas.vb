@@ -210,7 +210,7 @@ Public Class VentanaExtraerPaginas
             arg = "-dLastPage=" & numeros(cont)
             estado = aniadirarglib(arg)
             comprobarerror(estado)
-            aniadirarglib(TextBox1.Text)
+            estado = aniadirarglib(TextBox1.Text)
             comprobarerror(estado)
             estado = ejecutarlib()
             comprobarerror(estado)

@@ -116,7 +116,7 @@ Public Class VentanaExtraerParteArchivo
             codig = aniadirarglib(arg)
             comprobarerror(codig)
             ' The input file goes last, after all switches, so Ghostscript applies them to it.
-            aniadirarglib(TextBox1.Text)
+            codig = aniadirarglib(TextBox1.Text)
             comprobarerror(codig)
 
             codig = ejecutarlib()
