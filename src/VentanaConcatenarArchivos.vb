@@ -315,13 +315,13 @@ Public Class VentanaConcatenarArchivos
         subproceso.SetApartmentState(ApartmentState.STA)
         ' The path is read before the thread starts.
         rutos = VentanaPrincipal.ruta_ghostscript
+        ' Every handler that edits the list or closes the form checks this flag and refuses while
+        ' it is True. It is set before the thread starts, so a second quick click is refused too.
+        Trabajando = True
         subproceso.Start()
 
     End Sub
     Private Sub ConcatenarArchivos()
-        ' Every handler that edits the list or closes the form checks this flag and refuses while
-        ' it is True.
-        Trabajando = True
         Me.Text = idiom.szTituloWorking
         ' With an empty list, no dialog is shown and only the title changes.
         If ListaArchivosConcatenar.Items.Count > 0 Then

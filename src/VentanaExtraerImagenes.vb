@@ -190,6 +190,8 @@ Public Class VentanaExtraerImagenes
         mihilo.SetApartmentState(ApartmentState.STA)
         ' The Ghostscript path is read on the UI thread before the worker starts.
         rutos = VentanaPrincipal.ruta_ghostscript
+        ' Set before the worker starts, so a second quick click is refused.
+        Trabajando = True
         mihilo.Start()
     End Sub
     Private Sub tratarcadena(ByVal cadena As String, ByRef numeros() As String, ByRef cantnumeros As Integer)
@@ -246,7 +248,6 @@ Public Class VentanaExtraerImagenes
         Dim arg As String
         Dim salida As String
         Dim counter As Integer
-        Trabajando = True
         Me.Text = idiom.szTituloWorking
         ComboBox1.Enabled = False
         ComboBox2.Enabled = False

@@ -122,6 +122,9 @@ Public Class VentanaExtraerPaginas
         ' The Ghostscript path is copied into a field before the thread starts, and the worker
         ' reads that field.
         rutos = VentanaPrincipal.ruta_ghostscript
+        ' While this is True, the buttons and closing the window are refused. It is set before the
+        ' worker starts, so a second quick click is refused too.
+        Trabajando = True
         hilo.Start()
     End Sub
 
@@ -172,8 +175,6 @@ Public Class VentanaExtraerPaginas
     End Sub
 
     Private Sub extraerparte()
-        ' While this is True, the buttons and closing the window are refused.
-        Trabajando = True
         Me.Text = idiom.szTituloWorking
         Dim cont As Integer
         Dim i As Integer

@@ -74,11 +74,12 @@ Public Class VentanaExtraerParteArchivo
         ' The Ghostscript path is read here, before the worker starts, and handed over through
         ' rutos.
         rutos = VentanaPrincipal.ruta_ghostscript
+        ' This flag makes the close and button handlers refuse a second job while this one runs.
+        ' It is set before the worker starts, so a second quick click is refused too.
+        Trabajando = True
         th.Start()
     End Sub
     Private Sub extraerparte()
-        ' This flag makes the close and button handlers refuse a second job while this one runs.
-        Trabajando = True
         Me.Text = idiom.szTituloWorking
         Dim saf As SaveFileDialog = New SaveFileDialog()
         saf.Filter = idiom.szFiltroSalida

@@ -63,10 +63,11 @@ Public Class VentanaExtraerTexto
         ' The save dialog is opened on this worker thread, which needs a single-threaded apartment.
         th.SetApartmentState(System.Threading.ApartmentState.STA)
         rutos = VentanaPrincipal.ruta_ghostscript
+        ' Set before the worker starts, so a second quick click is refused.
+        Trabajando = True
         th.Start()
     End Sub
     Private Sub extraertexto()
-        Trabajando = True
         Me.Text = idiom.szTituloWorking
         Dim saf As SaveFileDialog = New SaveFileDialog()
         saf.Filter = idiom.szFiltroSalidaTexto

@@ -94,11 +94,12 @@ Public Class VentanaGenerarTiff
         hilo.SetApartmentState(ApartmentState.STA)
         ' The Ghostscript path is read before the worker starts.
         rutos = VentanaPrincipal.ruta_ghostscript
+        ' Set before the worker starts, so a second quick click is refused.
+        Trabajando = True
         hilo.Start()
     End Sub
 
     Private Sub generartiff()
-        Trabajando = True
         Me.Text = idiom.szTituloWorking
         Dim retorno As Integer
         retorno = iniciarlib(rutos, 1)
