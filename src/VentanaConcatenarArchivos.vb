@@ -218,6 +218,10 @@ Public Class VentanaConcatenarArchivos
         ' Only Ctrl alone with V pastes. Modifiers must equal Control exactly, so Ctrl+Shift+V is
         ' ignored.
         If e.KeyCode = Keys.V AndAlso e.Modifiers = Keys.Control Then
+            If Trabajando Then
+                MsgBox(idiom.szEspere, , idiom.szTodavia)
+                Exit Sub
+            End If
             If Clipboard.ContainsFileDropList Then
                 Dim nuevos As New Collections.Specialized.StringCollection
                 nuevos = Clipboard.GetFileDropList
