@@ -372,6 +372,7 @@ Public Class VentanaConcatenarArchivos
                 ' no owner window.
                 MsgBox(SaveFileDialog1.FileName & vbCr & vbLf & idiom.szConexito, MsgBoxStyle.SystemModal + MsgBoxStyle.Information, "SelreLia")
             End If
+            SaveFileDialog1.Dispose()
 
 
         End If

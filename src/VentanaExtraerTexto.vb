@@ -97,6 +97,7 @@ Public Class VentanaExtraerTexto
             comprobarerror(codig)
             MsgBox((saf.FileName + vbCr + vbLf) & idiom.szConexito, MsgBoxStyle.OkOnly + MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "SelreLia")
         End If
+        saf.Dispose()
         Me.Text = idiom.szTituloReady
         Trabajando = False
     End Sub
