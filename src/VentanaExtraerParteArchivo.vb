@@ -109,11 +109,12 @@ Public Class VentanaExtraerParteArchivo
             codig = aniadirarglib(arg)
             comprobarerror(codig)
             ' Both page boxes are limited to 1 through 1000000, so values 3 and 7 give
-            ' -dFirstPage=3 and -dLastPage=7.
-            arg = "-dFirstPage=" + NumericUpDown1.Value.ToString
+            ' -dFirstPage=3 and -dLastPage=7. Reversed values are swapped, as the page lists
+            ' of the other windows swap a reversed range: 7 and 3 give the same pages.
+            arg = "-dFirstPage=" + Math.Min(NumericUpDown1.Value, NumericUpDown2.Value).ToString
             codig = aniadirarglib(arg)
             comprobarerror(codig)
-            arg = "-dLastPage=" + NumericUpDown2.Value.ToString
+            arg = "-dLastPage=" + Math.Max(NumericUpDown1.Value, NumericUpDown2.Value).ToString
             codig = aniadirarglib(arg)
             comprobarerror(codig)
             ' The input file goes last, after all switches, so Ghostscript applies them to it.
