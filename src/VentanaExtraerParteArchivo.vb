@@ -129,6 +129,7 @@ Public Class VentanaExtraerParteArchivo
             ' SystemModal keeps this message on top, since it is raised from the worker thread.
             MsgBox((saf.FileName + vbCr + vbLf) & idiom.szConexito, MsgBoxStyle.OkOnly + MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "SelreLia")
         End If
+        saf.Dispose()
         Me.Text = idiom.szTituloReady
         Trabajando = False
     End Sub
