@@ -276,7 +276,9 @@ Public Class VentanaExtraerImagenes
             arg = "-r" & ComboBox3.SelectedItem.ToString & "x" & ComboBox3.SelectedItem.ToString
             retorno = aniadirarglib(arg)
             comprobarerror(retorno)
-            salida = "-sOUTPUTFILE="
+            ' Spelt -sOutputFile: in Ghostscript's default safe mode a device writes only the file so
+            ' named, and nothing outside the temp folder under -sOUTPUTFILE.
+            salida = "-sOutputFile="
             salida = salida + TextBox2.Text
             salida = salida + IO.Path.DirectorySeparatorChar
             ' The page number is padded to ten digits and put before the PDF's file name, so page

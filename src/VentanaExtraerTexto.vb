@@ -87,7 +87,9 @@ Public Class VentanaExtraerTexto
             comprobarerror(codig)
             codig = aniadirarglib("-dBATCH")
             comprobarerror(codig)
-            codig = aniadirarglib("-sOUTPUTFILE=" + saf.FileName)
+            ' Spelt -sOutputFile: in Ghostscript's default safe mode a device writes only the file so
+            ' named, and nothing outside the temp folder under -sOUTPUTFILE.
+            codig = aniadirarglib("-sOutputFile=" + saf.FileName)
             comprobarerror(codig)
             codig = aniadirarglib(TextBox1.Text)
             comprobarerror(codig)

@@ -113,7 +113,9 @@ Public Class VentanaGenerarTiff
         retorno = aniadirarglib("-r" & ComboBox2.SelectedItem.ToString & "x" & ComboBox2.SelectedItem.ToString)
         comprobarerror(retorno)
         ' Every page of the pdf goes into this one tif.
-        retorno = aniadirarglib("-sOUTPUTFILE=" & TextBox2.Text)
+        ' Spelt -sOutputFile: in Ghostscript's default safe mode a device writes only the file so
+        ' named, and nothing outside the temp folder under -sOUTPUTFILE.
+        retorno = aniadirarglib("-sOutputFile=" & TextBox2.Text)
         comprobarerror(retorno)
         retorno = aniadirarglib(TextBox1.Text)
         comprobarerror(retorno)

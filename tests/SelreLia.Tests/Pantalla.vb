@@ -27,10 +27,11 @@ Public Module Pantalla
 
     ''' <summary>
     ''' A new empty folder as the current directory, with a SelreLia.cfg of the given lines unless
-    ''' Nothing.
+    ''' Nothing. It is made in the home folder, as a user's files are: Ghostscript's safe mode lets
+    ''' its devices write in the temp folder whatever switch names the file.
     ''' </summary>
     Public Sub NuevaCarpeta(ParamArray cfg() As String)
-        Carpeta = IO.Path.Combine(IO.Path.GetTempPath, "selrelia-" & Guid.NewGuid.ToString("N"))
+        Carpeta = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "selrelia-" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(Carpeta)
         Environment.CurrentDirectory = Carpeta
         CarpetaDeLosDialogos(Carpeta)
