@@ -14,7 +14,7 @@ Public Class VentanaConcatenarArchivos
     Dim numero_archivo As Integer = 1
     Dim flechasparriba As Boolean
     Dim items_seleccionados As ListView.SelectedListViewItemCollection
-    Dim rutos As String
+    Dim ruta_ghostscript As String
     Dim subproceso As New System.Threading.Thread(AddressOf ConcatenarArchivos)
     Dim Trabajando As Boolean
     Dim Idio As Idiomas
@@ -318,7 +318,7 @@ Public Class VentanaConcatenarArchivos
         ' SaveFileDialog needs an STA thread, and new threads default to MTA.
         subproceso.SetApartmentState(ApartmentState.STA)
         ' The path is read before the thread starts.
-        rutos = VentanaPrincipal.ruta_ghostscript
+        ruta_ghostscript = VentanaPrincipal.ruta_ghostscript
         ' Every handler that edits the list or closes the form checks this flag and refuses while
         ' it is True. It is set before the thread starts, so a second quick click is refused too.
         Trabajando = True
@@ -341,7 +341,7 @@ Public Class VentanaConcatenarArchivos
                 Dim codigo As Integer
                 ' Every call result goes through comprobarerror, which ends the application on
                 ' anything other than 1.
-                codigo = iniciarlib(rutos, 1)
+                codigo = iniciarlib(ruta_ghostscript, 1)
                 comprobarerror(codigo)
                 ' These are Ghostscript switches: no pause between pages, the pdfwrite device, and
                 ' exit once the inputs are done.

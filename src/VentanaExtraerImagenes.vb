@@ -3,7 +3,7 @@ Imports System.Threading
 Public Class VentanaExtraerImagenes
     Dim idiom As Object
     Dim idio As Idiomas
-    Dim rutos As String
+    Dim ruta_ghostscript As String
     Dim Trabajando As Boolean
     ''' <summary>
     ''' numeros always has one spare slot past its end; cantnumeros is the number of filled entries.
@@ -189,7 +189,7 @@ Public Class VentanaExtraerImagenes
         Dim mihilo As New Thread(AddressOf extraerparte)
         mihilo.SetApartmentState(ApartmentState.STA)
         ' The Ghostscript path is read on the UI thread before the worker starts.
-        rutos = VentanaPrincipal.ruta_ghostscript
+        ruta_ghostscript = VentanaPrincipal.ruta_ghostscript
         ' Set before the worker starts, so a second quick click is refused.
         Trabajando = True
         mihilo.Start()
@@ -261,7 +261,7 @@ Public Class VentanaExtraerImagenes
             Else
                 modo = 0
             End If
-            retorno = iniciarlib(rutos, modo)
+            retorno = iniciarlib(ruta_ghostscript, modo)
             comprobarerror(retorno)
             arg = "-dNOPAUSE"
             retorno = aniadirarglib(arg)

@@ -4,7 +4,7 @@ Public Class VentanaExtraerPaginas
 
     Private idiom As Object
     Private idio As Idiomas
-    Private rutos As String
+    Private ruta_ghostscript As String
     Private Trabajando As Boolean
     Private numeros(1) As String
     Private cantnumeros As Integer
@@ -121,7 +121,7 @@ Public Class VentanaExtraerPaginas
         hilo.SetApartmentState(ApartmentState.STA)
         ' The Ghostscript path is copied into a field before the thread starts, and the worker
         ' reads that field.
-        rutos = VentanaPrincipal.ruta_ghostscript
+        ruta_ghostscript = VentanaPrincipal.ruta_ghostscript
         ' While this is True, the buttons and closing the window are refused. It is set before the
         ' worker starts, so a second quick click is refused too.
         Trabajando = True
@@ -187,7 +187,7 @@ Public Class VentanaExtraerPaginas
             End If
             ' Only the first iteration passes 1 and every later one passes 0; the 1/0 pattern of
             ' finalizarlib below is the mirror image, so both must change together.
-            estado = iniciarlib(rutos, i)
+            estado = iniciarlib(ruta_ghostscript, i)
             comprobarerror(estado)
             Dim arg As String
             arg = "-dNOPAUSE"

@@ -3,7 +3,7 @@ Public Class VentanaExtraerParteArchivo
     Dim idiom 'interfaz con los literales
     Dim Idio As Idiomas
     'para el hilo de lanzamiento
-    Dim rutos As String
+    Dim ruta_ghostscript As String
     Dim Trabajando As Boolean
     'ventana
 
@@ -72,8 +72,8 @@ Public Class VentanaExtraerParteArchivo
         ' single-threaded apartment.
         th.SetApartmentState(System.Threading.ApartmentState.STA)
         ' The Ghostscript path is read here, before the worker starts, and handed over through
-        ' rutos.
-        rutos = VentanaPrincipal.ruta_ghostscript
+        ' ruta_ghostscript.
+        ruta_ghostscript = VentanaPrincipal.ruta_ghostscript
         ' This flag makes the close and button handlers refuse a second job while this one runs.
         ' It is set before the worker starts, so a second quick click is refused too.
         Trabajando = True
@@ -92,7 +92,7 @@ Public Class VentanaExtraerParteArchivo
         If saf.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim arg As String
             Dim codig As Integer
-            codig = iniciarlib(rutos, 1)
+            codig = iniciarlib(ruta_ghostscript, 1)
             comprobarerror(codig)
             ' NOPAUSE and BATCH let Ghostscript run without prompts and exit when done; pdfwrite
             ' makes the output a PDF.

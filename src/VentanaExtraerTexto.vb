@@ -2,7 +2,7 @@ Public Class VentanaExtraerTexto
     Dim idiom 'interfaz con los literales
     Dim Idio As Idiomas
     'para el hilo de lanzamiento
-    Dim rutos As String
+    Dim ruta_ghostscript As String
     Dim Trabajando As Boolean
 
     Private Sub VentanaExtraerTexto_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -62,7 +62,7 @@ Public Class VentanaExtraerTexto
         Dim th = New Threading.Thread(AddressOf extraertexto)
         ' The save dialog is opened on this worker thread, which needs a single-threaded apartment.
         th.SetApartmentState(System.Threading.ApartmentState.STA)
-        rutos = VentanaPrincipal.ruta_ghostscript
+        ruta_ghostscript = VentanaPrincipal.ruta_ghostscript
         ' Set before the worker starts, so a second quick click is refused.
         Trabajando = True
         th.Start()
@@ -78,7 +78,7 @@ Public Class VentanaExtraerTexto
 
         If saf.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim codig As Integer
-            codig = iniciarlib(rutos, 1)
+            codig = iniciarlib(ruta_ghostscript, 1)
             comprobarerror(codig)
             ' txtwrite writes the text of every page, in page order.
             codig = aniadirarglib("-dNOPAUSE")

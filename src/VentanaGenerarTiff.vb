@@ -3,7 +3,7 @@ Imports System.Threading
 Public Class VentanaGenerarTiff
     Dim idiom As Object
     Dim idio As Idiomas
-    Dim rutos As String
+    Dim ruta_ghostscript As String
     Dim Trabajando As Boolean
 
     Private Sub VentanaGenerarTiff_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -93,7 +93,7 @@ Public Class VentanaGenerarTiff
         Dim hilo As New Thread(AddressOf generartiff)
         hilo.SetApartmentState(ApartmentState.STA)
         ' The Ghostscript path is read before the worker starts.
-        rutos = VentanaPrincipal.ruta_ghostscript
+        ruta_ghostscript = VentanaPrincipal.ruta_ghostscript
         ' Set before the worker starts, so a second quick click is refused.
         Trabajando = True
         hilo.Start()
@@ -102,7 +102,7 @@ Public Class VentanaGenerarTiff
     Private Sub generartiff()
         Me.Text = idiom.szTituloWorking
         Dim retorno As Integer
-        retorno = iniciarlib(rutos, 1)
+        retorno = iniciarlib(ruta_ghostscript, 1)
         comprobarerror(retorno)
         retorno = aniadirarglib("-dNOPAUSE")
         comprobarerror(retorno)
