@@ -51,7 +51,7 @@ Public Class VentanaExtraerImagenes
         ' 0 always exists.
         ComboBox2.SelectedIndex = 0
     End Sub
-    Private Sub VentanaExtraerPaginas_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub VentanaExtraerImagenes_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         VentanaPrincipal.Show()
     End Sub
     ''' <summary>
@@ -64,7 +64,7 @@ Public Class VentanaExtraerImagenes
         End If
     End Sub
 
-    Private Sub VentanaExtraerPaginas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub VentanaExtraerImagenes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Proceso iniciado normalmente
         Trabajando = False
         ' extraerparte runs on its own thread but sets Me.Text and enables or disables the combo
