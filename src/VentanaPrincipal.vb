@@ -42,11 +42,11 @@ Public Class VentanaPrincipal
         directorio_actual = ruta_actual
         If FileIO.FileSystem.FileExists(ruta_actual & "SelreLia.cfg") Then
 
-            Dim writer As System.IO.StreamReader
-            writer = New System.IO.StreamReader(ruta_actual & "SelreLia.cfg")
-            ruta_ghostscript = writer.ReadLine
-            version_cfg = writer.ReadLine()
-            writer.Close()
+            Dim lector As System.IO.StreamReader
+            lector = New System.IO.StreamReader(ruta_actual & "SelreLia.cfg")
+            ruta_ghostscript = lector.ReadLine
+            version_cfg = lector.ReadLine()
+            lector.Close()
             ' The saved path is kept only if that file still exists and the second line matches
             ' idiom.numbits. Otherwise the settings file is deleted and the user is asked again.
             If FileIO.FileSystem.FileExists(ruta_ghostscript) And _
