@@ -115,7 +115,7 @@ Public Class VentanaConcatenarArchivos
             newTopIndex = ListaArchivosConcatenar.TopItem.Index
             Dim textos_seleccionados As New Collections.Specialized.StringCollection
             For Each item As ListViewItem In items_seleccionados
-                textos_seleccionados.Add(item.Text.ToString)
+                textos_seleccionados.Add(item.Text)
                 If textos_seleccionados.Count = 1 Then
                     firstSelected = item.Text
                 End If
@@ -169,25 +169,25 @@ Public Class VentanaConcatenarArchivos
             ' Copies the items that stay ahead of the insertion point. The index is bounded by
             ' both counts so it cannot pass the end of the shortened list.
             While i < (HighlightIndexFinal - elementosborrados) And i < vItemsCountFinal And i < vItemsCount
-                listaarchivos.Add(ListaArchivosConcatenar.Items.Item(i).Text.ToString)
+                listaarchivos.Add(ListaArchivosConcatenar.Items.Item(i).Text)
                 i = i + 1
                 cuenta = cuenta + 1
             End While
             i = 0
             While i < textos_seleccionados.Count And cuenta < vItemsCountFinal
-                listaarchivos.Add(textos_seleccionados.Item(i).ToString)
+                listaarchivos.Add(textos_seleccionados.Item(i))
                 i = i + 1
             End While
             ' Appends whatever is left after the insertion point, starting where the first loop
             ' stopped.
             While cuenta < ListaArchivosConcatenar.Items.Count
-                listaarchivos.Add(ListaArchivosConcatenar.Items.Item(cuenta).Text.ToString)
+                listaarchivos.Add(ListaArchivosConcatenar.Items.Item(cuenta).Text)
                 cuenta = cuenta + 1
             End While
             ListaArchivosConcatenar.Items.Clear()
             i = 0
             While i < listaarchivos.Count
-                ListaArchivosConcatenar.Items.Add(listaarchivos.Item(i).ToString)
+                ListaArchivosConcatenar.Items.Add(listaarchivos.Item(i))
                 i = i + 1
             End While
             Dim currentTopItem2 = currentTopItem
@@ -360,7 +360,7 @@ Public Class VentanaConcatenarArchivos
                 ' Input files are passed in the current list order, which becomes the page order
                 ' of the output PDF.
                 For Each it As ListViewItem In ListaArchivosConcatenar.Items
-                    nombrearchivo = it.Text.ToString
+                    nombrearchivo = it.Text
                     codigo = aniadirarglib(nombrearchivo)
                     comprobarerror(codigo)
                 Next

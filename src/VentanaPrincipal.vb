@@ -67,7 +67,7 @@ Public Class VentanaPrincipal
             ' Settings file format: line one is the Ghostscript path, line two is idiom.numbits.
             ' The check on load reads them in this order.
             writer = New System.IO.StreamWriter(ruta_actual & "SelreLia.cfg")
-            ruta_ghostscript = ventana_busqueda.FileName.ToString
+            ruta_ghostscript = ventana_busqueda.FileName
             writer.WriteLine(ruta_ghostscript)
             writer.WriteLine(idiom.numbits)
             writer.Close()
