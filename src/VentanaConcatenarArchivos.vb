@@ -190,14 +190,13 @@ Public Class VentanaConcatenarArchivos
                 ListaArchivosConcatenar.Items.Add(listaarchivos.Item(i))
                 i = i + 1
             End While
-            Dim currentTopItem2 = currentTopItem
             ' When the old top row was the first moved item, the same scroll index is kept.
             ' Otherwise the old top row is restored, and the view scrolls up if needed so the
             ' first moved item shows.
             If ListaArchivosConcatenar.FindItemWithText(currentTopItem).Index = ListaArchivosConcatenar.FindItemWithText(firstSelected).Index Then
                 ListaArchivosConcatenar.TopItem = ListaArchivosConcatenar.Items.Item(newTopIndex)
             Else
-                ListaArchivosConcatenar.TopItem = ListaArchivosConcatenar.FindItemWithText(currentTopItem2)
+                ListaArchivosConcatenar.TopItem = ListaArchivosConcatenar.FindItemWithText(currentTopItem)
                 If ListaArchivosConcatenar.TopItem.Index > ListaArchivosConcatenar.FindItemWithText(firstSelected).Index Then
                     ListaArchivosConcatenar.TopItem = ListaArchivosConcatenar.FindItemWithText(firstSelected)
                 End If
@@ -223,7 +222,7 @@ Public Class VentanaConcatenarArchivos
                 Exit Sub
             End If
             If Clipboard.ContainsFileDropList Then
-                Dim nuevos As New Collections.Specialized.StringCollection
+                Dim nuevos As Collections.Specialized.StringCollection
                 nuevos = Clipboard.GetFileDropList
                 ' Mono gives no list copied in another program, only its text: one file:// address a line.
                 If nuevos Is Nothing Then
@@ -242,7 +241,7 @@ Public Class VentanaConcatenarArchivos
         For Each archivo As String In nu
             Dim extension As String = IO.Path.GetExtension(archivo)
 
-            Dim it As New ListViewItem
+            Dim it As ListViewItem
             ' FindItemWithText matches the first item whose text starts with the path, so the
             ' exact compare below decides whether it is really a duplicate.
             it = ListaArchivosConcatenar.FindItemWithText(archivo)
@@ -449,7 +448,7 @@ Public Class VentanaConcatenarArchivos
                 desplazamiento = 0
             End If
         End If
-        Dim itrecordar = New ListViewItem
+        Dim itrecordar As ListViewItem
         Dim i As Integer = ListaArchivosConcatenar.TopItem.Index
         i = i + desplazamiento
         ' Scrolling stops at the first and last item.
