@@ -428,7 +428,7 @@ Public Class VentanaConcatenarArchivos
     ''' and Shift+Alt scrolls up one row.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim sube As New Microsoft.VisualBasic.Devices.Keyboard
+        Dim teclado As New Microsoft.VisualBasic.Devices.Keyboard
         If ListaArchivosConcatenar.Items.Count < 1 Then
             Exit Sub
         End If
@@ -438,10 +438,10 @@ Public Class VentanaConcatenarArchivos
             Timer1.Interval = Timer1.Interval - 1
         End If
         Dim desplazamiento As Integer
-        If sube.CtrlKeyDown And sube.AltKeyDown Then
+        If teclado.CtrlKeyDown And teclado.AltKeyDown Then
             desplazamiento = 1
         Else
-            If sube.ShiftKeyDown And sube.AltKeyDown Then
+            If teclado.ShiftKeyDown And teclado.AltKeyDown Then
                 desplazamiento = -1
             Else
                 Timer1.Interval = 65
