@@ -384,13 +384,13 @@ Public Class VentanaConcatenarArchivos
     ''' </summary>
     Private Sub comprobarerror(ByVal codigo As Integer)
         If codigo <> 1 Then
-            Dim mensa As String
+            Dim mensaje As String
             If Not Idio.encastellano Then
-                mensa = "An error has happened. Check that the input files are valid pdf or psfiles." + vbCrLf + "SelreLia will finish."
+                mensaje = "An error has happened. Check that the input files are valid pdf or psfiles." + vbCrLf + "SelreLia will finish."
             Else
-                mensa = "Un error ha ocurrido. Compruebe que los ficheros de entrada son ficheros pdf o ps válidos." + vbCrLf + "SelreLia va a finalizar."
+                mensaje = "Un error ha ocurrido. Compruebe que los ficheros de entrada son ficheros pdf o ps válidos." + vbCrLf + "SelreLia va a finalizar."
             End If
-            MsgBox(mensa, MsgBoxStyle.Critical, "SelreLia")
+            MsgBox(mensaje, MsgBoxStyle.Critical, "SelreLia")
             End
         End If
     End Sub

@@ -104,17 +104,17 @@ Public Class VentanaExtraerTexto
         Trabajando = False
     End Sub
     Private Sub comprobarerror(ByVal codigo As Integer)
-        Dim todo As String
+        Dim mensaje As String
         ' Any code other than 1 counts as failure; End then closes the whole application.
         If codigo <> 1 Then
             If Idio.encastellano = False Then
-                todo = "An error has happened. Check that the input files are valid pdf or psfiles." + vbCrLf _
+                mensaje = "An error has happened. Check that the input files are valid pdf or psfiles." + vbCrLf _
                               + "SelreLia will finish."
             Else
-                todo = "Un error ha ocurrido. Compruebe que los ficheros de entrada son ficheros pdf o ps válidos." + vbCrLf _
+                mensaje = "Un error ha ocurrido. Compruebe que los ficheros de entrada son ficheros pdf o ps válidos." + vbCrLf _
                   + "SelreLia va a finalizar."
             End If
-            MsgBox(todo, MsgBoxStyle.Critical, "SelreLia")
+            MsgBox(mensaje, MsgBoxStyle.Critical, "SelreLia")
             End
         End If
     End Sub
